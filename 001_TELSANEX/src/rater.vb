@@ -550,9 +550,9 @@ Public Class rater
                 iRow("M2M") = (Base * it.Weight2M) * ItArbFinal
                 iRow("M5M") = (Base * it.Weight5M) * ItArbFinal
                 iRow("M10M") = (Base * it.Weight10M) * ItArbFinal
-                iRow("M20M") = (Base * it.Weight10M) * ItArbFinal
-                iRow("M30M") = (Base * it.Weight10M) * ItArbFinal
-                iRow("M40M") = (Base * it.Weight10M) * ItArbFinal
+                iRow("M20M") = (Base * it.Weight20M) * ItArbFinal
+                iRow("M30M") = (Base * it.Weight30M) * ItArbFinal
+                iRow("M40M") = (Base * it.Weight40M) * ItArbFinal
                 ds.Tables(0).Rows.Add(iRow)
                 vCount += 1
             Loop Until vCount > 17
