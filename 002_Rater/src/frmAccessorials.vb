@@ -5,7 +5,6 @@ Public Class frmAccessorials
             ' Set False before DataSource, or the grid adds a column per table field beside the
             ' designer ones.
             .AutoGenerateColumns = False
-            .DataSource = frmMain.GetAccDataSet.Tables("AccTable")
             'Configure columns to display from AccTable
             .AutoGenerateColumns = False
             ' Columns are bound by index, so the designer column order must not change.
@@ -30,6 +29,7 @@ Public Class frmAccessorials
             .Columns(3).DataPropertyName = "AccValue"
             .Columns(4).DataPropertyName = "AccMin"
             .Columns(5).DataPropertyName = "AccMax"
+            .DataSource = frmMain.GetAccDataSet.Tables("AccTable")
         End With
     End Sub
 
