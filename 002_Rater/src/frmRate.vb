@@ -486,9 +486,10 @@ Public Class frmRate
     End Sub
     '********************************************************************************************************
     'Runs as soon as enough data has been entered in datagrid (or changed)
-    Private Sub dgFreight_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgFreight.CellValidated
+    Private Sub dgFreight_CellValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgFreight.CellValidated, dgFreight.CellEndEdit
         ' This fires when a freight grid cell is left after editing, so each class or weight
-        ' change reprices the whole shipment.
+        ' change reprices the whole shipment. Mono commits the typed value only after CellValidated,
+        ' so CellEndEdit runs it again once the value is in the cell.
         Recalculate()
     End Sub
     '********************************************************************************************************

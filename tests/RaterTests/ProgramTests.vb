@@ -38,6 +38,30 @@ Public Class ProgramTests
     End Sub
 
     ''' <summary>
+    ''' 27601 to 29201 (Columbia), class 70 entered in the grid as a user does: 1500 lb in the M1M
+    ''' band at 14.6104 is 219.16 gross; 1600 lb typed over it, 233.77.
+    ''' </summary>
+    <Test>
+    Public Sub FreightGridRatesWhatIsTyped()
+        StartEvaluating()
+        Dim r As frmRate = Forms.frmRate
+        TypeInto(r.txtOrg, "27601")
+        TypeInto(r.txtDst, "29201")
+        Dim g As DataGridView = r.dgFreight
+        Dim enter = Sub(cell As Integer, text As String)
+                        g.CurrentCell = g.Rows(0).Cells(cell)
+                        g.BeginEdit(True)
+                        g.EditingControl.Text = text
+                        g.CurrentCell = g.Rows(0).Cells(cell + 1)
+                    End Sub
+        enter(0, "70")
+        enter(1, "1500")
+        Assert.AreEqual(219.16D.ToString("c"), r.txtGross.Text)
+        enter(1, "1600")
+        Assert.AreEqual(233.77D.ToString("c"), r.txtGross.Text)
+    End Sub
+
+    ''' <summary>
     ''' 27601 direct to 30303 (Atlanta) interline: the interline discount, 30 %, applies.
     ''' </summary>
     <Test>
