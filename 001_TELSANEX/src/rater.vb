@@ -162,6 +162,7 @@ Public Class rater
             If mConversionRequest(X) = True Then
                 Dim fs As FileStream = Nothing
                 Dim sr As StreamReader = Nothing
+                Dim BW As BinaryWriter = Nothing
 
                 Try
                     ' Text comes from TextData under the rate base folder. The .bin file is
@@ -182,7 +183,7 @@ Public Class rater
                             ' Example: Sect3mwb.txt becomes Sect3mwb.bin, which is the name
                             ' Read_Sect3 builds from "Sect3" & Tariff.
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -219,7 +220,7 @@ Public Class rater
                             Dim RecsConverted As Integer = 0
                             Dim Cycle As Integer = 0
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -250,7 +251,7 @@ Public Class rater
                             Dim RecsConverted As Integer = 0
                             Dim Cycle As Integer = 0
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -291,7 +292,7 @@ Public Class rater
                             Dim RecsConverted As Integer = 0
                             Dim Cycle As Integer = 0
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -320,7 +321,7 @@ Public Class rater
                             Dim RecsConverted As Integer = 0
                             Dim Cycle As Integer = 0
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -352,7 +353,7 @@ Public Class rater
                             Dim RecsConverted As Integer = 0
                             Dim Cycle As Integer = 0
                             Dim BinFile As String = mDataPath & "\" & Mid(mFileList(X), 1, mFileList(X).IndexOf(".")) & ".bin"
-                            Dim BW As New BinaryWriter(File.Open(BinFile, FileMode.Create))
+                            BW = New BinaryWriter(File.Open(BinFile, FileMode.Create))
                             RaiseEvent ConversionStarted(X, NumRecs)
                             Do
                                 Dim StrRead As String = sr.ReadLine
@@ -381,12 +382,13 @@ Public Class rater
                     End Select
                 Catch exc As Exception
 
-                    ' Any failure ends the whole build, so the remaining requested files are not
-                    ' converted. Finally still closes the text reader and stream.
-                    Return
+                    ' A failure is reported for this file, and the remaining requested files are
+                    ' still converted. Finally closes the text reader, stream and binary file.
+                    RaiseEvent ConversionError(X, exc.Message)
                 Finally
                     If sr IsNot Nothing Then sr.Close()
                     If fs IsNot Nothing Then fs.Close()
+                    If BW IsNot Nothing Then BW.Close()
                 End Try
             End If
         Next
@@ -469,10 +471,10 @@ Public Class rater
                 DstBase = Sect3Dst.BaseCode
 
                 ' For rmb the two base codes are put in order before the lookup, so either
-                ' direction finds the same Sect4 row. The values are Strings at this point, so the
-                ' ordering is text order.
+                ' direction finds the same Sect4 row. The values are Strings at this point, so they
+                ' are compared as numbers, the order of the Sect4 file.
                 If Tariffs(tac) = "rmb" Then
-                    If OrgBase > DstBase Then
+                    If CInt(OrgBase) > CInt(DstBase) Then
                         OrgBase = Sect3Dst.BaseCode
                         DstBase = Sect3Org.BaseCode
                     End If
@@ -585,10 +587,9 @@ Public Class rater
 
             Dim EndTime As DateTime = Now
             Dim ts As TimeSpan = EndTime.Subtract(StartTime)
-            ' Milliseconds is only the 0 to 999 part of the span, so a 1.2 s rate reports 200.
-            ' This also replaces the read counts that ReadMin and ReadItArb appended during this
-            ' call.
-            mTimingMsg = ts.Milliseconds.ToString
+            ' The whole span in milliseconds, so a 1.2 s rate reports 1200. This also replaces the
+            ' read counts that ReadMin and ReadItArb appended during this call.
+            mTimingMsg = CLng(ts.TotalMilliseconds).ToString
         Catch ex As Exception
             ds.Tables("Info").Rows(0).Item(4) = ex.Message
             ' All lookups share BR, so closing it here releases a file left open when a read
@@ -689,9 +690,11 @@ Public Class rater
         BinFile = ""
 
         BinFile = "Sect3" & Tariff & ".bin"
-        ' A non-numeric code leaves the key at 0, so Canadian postal codes are searched here as 0.
+        ' A non-numeric code is a Canadian postal code, searched as its packed number.
         If IsNumeric(ZipCode) Then
             TempUInt32 = Convert.ToUInt32(ZipCode)
+        Else
+            TempUInt32 = ZipcodeToUInt32(ZipCode, 6)
         End If
 
         ' Records are 18 bytes: two one-byte chars and four 4-byte integers. For the halving
@@ -1000,7 +1003,8 @@ Public Class rater
             Else
                 found = True
             End If
-            If CurrPos <> HiPos Then CurrPos += 1
+            If CurrPos = HiPos Then Exit Do
+            CurrPos += 1
             If ReadCount > 100 Then
                 BR.Close()
                 Return Nothing
@@ -1164,6 +1168,9 @@ Public Class rater
         found = False
 
         ReturnFactor = 1
+        ' Canadian postal codes are compared as their packed numbers, as Read_Sect3 searches them.
+        Org = ZipcodeToUInt32(Org, 6)
+        Dst = ZipcodeToUInt32(Dst, 6)
 
         Do While CurrPos <= HiPos
             ReadCount += 1

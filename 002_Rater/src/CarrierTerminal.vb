@@ -58,9 +58,10 @@ Public Class CarrierTerminal
             .Parameters.AddWithValue("@Zip", Zip)
             .Parameters.AddWithValue("@Country", "")
             .Parameters.AddWithValue("@OorD", OrgOrDst)
-            ' SingleRow means only the first matching row is read.
-            Dim r As SqlClient.SqlDataReader = cmd.ExecuteReader(CommandBehavior.SingleRow)
+            Dim r As SqlClient.SqlDataReader = Nothing
             Try
+                ' SingleRow means only the first matching row is read.
+                r = cmd.ExecuteReader(CommandBehavior.SingleRow)
                 ' If no row matches, every field of the returned structure stays Nothing.
                 If r.Read Then
                     With r
@@ -86,9 +87,9 @@ Public Class CarrierTerminal
             Catch ex As Exception
                 Throw New Exception("Could not read the terminal record" & vbCrLf & ex.Message)
             Finally
-                ' Runs on both success and read failure, so the reader and connection are released
-                ' either way.
-                r.Close()
+                ' Runs on success and on a failed call or read, so the reader and connection are
+                ' released either way.
+                If r IsNot Nothing Then r.Close()
                 .Connection.Close()
             End Try
         End With

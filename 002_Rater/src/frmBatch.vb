@@ -177,10 +177,10 @@ Public Class frmBatch
                     ' Maximum.
                     pbProgress.Value = row
                     Dim v As Boolean = True
-                    ' Rows with fewer than five fields, no PickUp column, a pickup that is not a
-                    ' date, or a pickup outside the picker range are skipped and not written to
-                    ' the results file.
-                    If cl.Length < 5 Then
+                    ' Rows with fewer than five fields or too few to hold the PickUp, Org and Dst
+                    ' columns, no PickUp column, a pickup that is not a date, or a pickup outside
+                    ' the picker range are skipped and not written to the results file.
+                    If cl.Length < 5 Or cl.Length <= colNum(0) Or cl.Length <= colNum(1) Or cl.Length <= colNum(2) Then
                         v = False
                     ElseIf colNum(0) <> -1 And IsDate(cl(colNum(0))) Then
                         If CDate(cl(colNum(0))) < dpStart.Value Or CDate(cl(colNum(0))) > dpEnd.Value Then
@@ -297,28 +297,28 @@ Public Class frmBatch
 
                                 'Set break point
                                 Select Case totweight
-                                    Case 1 To 499
+                                    Case Is < 500
                                         break = 1
                                         maxweight = 500
-                                    Case 500 To 999
+                                    Case Is < 1000
                                         break = 2
                                         maxweight = 1000
-                                    Case 1000 To 1999
+                                    Case Is < 2000
                                         break = 3
                                         maxweight = 2000
-                                    Case 2000 To 4999
+                                    Case Is < 5000
                                         break = 4
                                         maxweight = 5000
-                                    Case 5000 To 9999
+                                    Case Is < 10000
                                         break = 5
                                         maxweight = 10000
-                                    Case 10000 To 19999
+                                    Case Is < 20000
                                         break = 6
                                         maxweight = 20000
-                                    Case 20000 To 29999
+                                    Case Is < 30000
                                         break = 7
                                         maxweight = 30000
-                                    Case 30000 To 39999
+                                    Case Is < 40000
                                         break = 8
                                         maxweight = 40000
                                     Case Else
@@ -445,9 +445,10 @@ Public Class frmBatch
                                                         accTot = (tmpFAC * CDec(dr("AccValue"))) / 100
                                                     Case 1 'Flat Charge
                                                         accTot = dr("AccValue")
-                                                    Case 2 'Percent of invoice
+                                                    Case 2 'Per Cwt of the total weight, as on the Rate screen
                                                         accTot = (totweight * CDec(dr("AccValue"))) / 100
                                                     Case 3 'As Negotiated
+                                                        accTot = 0 'Nothing to compute from, so only AccMin applies
                                                     ' Uses the larger of the gross and the minimum
                                                     ' charge as the base.
                                                     Case 4 'Max of MC/Class
@@ -480,11 +481,11 @@ Public Class frmBatch
                             If colNum(13) <> -1 Then
                                 Dim CalcDiscount As Decimal = 0
                                 If IsNumeric(cl(colNum(13))) Then
-                                    If tmpTot <> CDec(cl(colNum(13))) Then
+                                    If tmpTot <> CDec(cl(colNum(13))) And tmpTot <> 0 Then
                                         ' Net effective discount is (gross - NetCost) / gross
                                         ' rounded to two places, e.g. 300 gross and 180 NetCost
                                         ' give 0.40, shown as a percent. It stays 0 when NetCost
-                                        ' equals the gross or is not numeric.
+                                        ' equals the gross or is not numeric, or the gross is 0.
                                         CalcDiscount = Math.Round((tmpTot - CDec(cl(colNum(13)))) / tmpTot, 2)
                                     End If
                                 End If

@@ -148,8 +148,11 @@ Public Class frmDisc
             chkDefRB.Checked = .GetIsDefaultRB
             txtDirDisc.Text = .GetDirDisc
             txtDirMin.Text = .GetDirMin
-            txtIntDisc.Text = .GetIntDisc
-            txtIntMin.Text = .GetIntMin
+            ' Direct service keeps the interline fields at the zero that Load put in them.
+            If .BasicInfo.ServiceType <> ServiceTypes.Direct Then
+                txtIntDisc.Text = .GetIntDisc
+                txtIntMin.Text = .GetIntMin
+            End If
             strFaks = .GetFAK
             chkFAK.Checked = .GetInterlineFAK
             cboDefMax.SelectedValue = .GetDefMax

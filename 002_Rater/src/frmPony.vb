@@ -126,6 +126,7 @@ Public Class frmPony
         End If
 
         Dim mincharge As Decimal
+        Dim runMincharge As Decimal
         Dim rtnDS As New DataSet
         Dim strFrom As String = ""
         Dim strTo As String = ""
@@ -178,9 +179,9 @@ Public Class frmPony
                                         strTo = txtPonyOrg.Text
                                         strDst = strLastZip
                                     End If
-                                    If tgtZipList.Count <= 5000 Then dgResults.Rows.Add(New String() {strTo, strFrom, strDst, lastrow.Item("Class"), mincharge, lastrow.Item("L5C"), lastrow.Item("M5C"), lastrow.Item("M1M"), lastrow.Item("M2M"), lastrow.Item("M5M"), lastrow.Item("M10M"), lastrow.Item("M20M"), lastrow.Item("M30M"), lastrow.Item("M40M")})
+                                    If tgtZipList.Count <= 5000 Then dgResults.Rows.Add(New String() {strTo, strFrom, strDst, lastrow.Item("Class"), runMincharge, lastrow.Item("L5C"), lastrow.Item("M5C"), lastrow.Item("M1M"), lastrow.Item("M2M"), lastrow.Item("M5M"), lastrow.Item("M10M"), lastrow.Item("M20M"), lastrow.Item("M30M"), lastrow.Item("M40M")})
                                     If chkCsv.Checked Then
-                                        Dim str As String = strTo & "," & strFrom & "," & strDst & "," & lastrow.Item("Class") & "," & mincharge & "," & lastrow.Item("L5C") & "," & lastrow.Item("M5C") & "," & lastrow.Item("M1M") & "," & lastrow.Item("M2M") & "," & lastrow.Item("M5M") & "," & lastrow.Item("M10M") & "," & lastrow.Item("M20M") & "," & lastrow.Item("M30M") & "," & lastrow.Item("M40M")
+                                        Dim str As String = strTo & "," & strFrom & "," & strDst & "," & lastrow.Item("Class") & "," & runMincharge & "," & lastrow.Item("L5C") & "," & lastrow.Item("M5C") & "," & lastrow.Item("M1M") & "," & lastrow.Item("M2M") & "," & lastrow.Item("M5M") & "," & lastrow.Item("M10M") & "," & lastrow.Item("M20M") & "," & lastrow.Item("M30M") & "," & lastrow.Item("M40M")
                                         writer.WriteLine(str)
                                     End If
                                 End If
@@ -191,6 +192,7 @@ Public Class frmPony
                         ' rtnDS becomes the reference result for the new run.
                         rtnDS.Clear()
                         rtnDS.Merge(ds)
+                        runMincharge = mincharge
 
                         If chkIB.Checked = True Then
                             strTo = strZip
@@ -344,8 +346,8 @@ Public Class frmPony
                             ' Skips the colon: for "123:456" start is "123" and last is "456".
                             Dim last As String = Mid(strZT, pos + 2, Len(strZT))
                             ' This compares strings; the zero padding below keeps the string order
-                            ' the same as the numeric order.
-                            Do Until start > last
+                            ' the same as the numeric order, up to 999, the last prefix.
+                            Do Until start > last Or Len(start) > 3
                                 For i As Integer = 0 To 99
                                     If i < 10 Then
                                         TestZip(zips, start & "0" & i)
@@ -354,7 +356,7 @@ Public Class frmPony
                                     End If
                                 Next
                                 start = CInt(start) + 1
-                                Do Until Len(start) = 3
+                                Do Until Len(start) >= 3
                                     start = "0" & start
                                 Loop
                             Loop

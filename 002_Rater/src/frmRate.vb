@@ -562,28 +562,28 @@ Public Class frmRate
             Next
             'Sets the default deficit levels
             Select Case Wt
-                Case 1 To 499
+                Case Is < 500
                     FVL = 1
                     u = 500
-                Case 500 To 999
+                Case Is < 1000
                     FVL = 2
                     u = 1000
-                Case 1000 To 1999
+                Case Is < 2000
                     FVL = 3
                     u = 2000
-                Case 2000 To 4999
+                Case Is < 5000
                     FVL = 4
                     u = 5000
-                Case 5000 To 9999
+                Case Is < 10000
                     FVL = 5
                     u = 10000
-                Case 10000 To 19999
+                Case Is < 20000
                     FVL = 6
                     u = 20000
-                Case 20000 To 29999
+                Case Is < 30000
                     FVL = 7
                     u = 30000
-                Case 30000 To 39999
+                Case Is < 40000
                     FVL = 8
                     u = 40000
                 Case Else
@@ -760,7 +760,7 @@ Public Class frmRate
                                 ACCFRT = ((Wt) * CDec(r3.Cells(4).Value)) / 100 'Calculates % of total weight
                             Case 3
                                 'Calculate code as a percentage of the COD amount
-                                If CDbl(txtCOD.Text) = 0 Then
+                                If Not IsNumeric(txtCOD.Text) OrElse CDbl(txtCOD.Text) = 0 Then
                                     ACCFRT = 0
                                 Else
                                     ACCFRT = (CDec(txtCOD.Text) * CDec(r3.Cells(4).Value)) / 100
@@ -778,7 +778,7 @@ Public Class frmRate
                         If ACCFRT < r3.Cells(5).Value Then
                             ACCFRT = r3.Cells(5).Value
                             accMinMax = " (Min)"
-                        ElseIf ACCFRT > r3.Cells(6).Value And r3.Cells(6).Value > 0 And Not CDbl(txtCOD.Text) = 0 Then
+                        ElseIf ACCFRT > r3.Cells(6).Value And r3.Cells(6).Value > 0 Then
                             ACCFRT = r3.Cells(6).Value
                             accMinMax = " (Max)"
                         End If

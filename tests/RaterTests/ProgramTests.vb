@@ -59,6 +59,16 @@ Public Class ProgramTests
         Assert.AreEqual(219.16D.ToString("c"), r.txtGross.Text)
         enter(1, "1600")
         Assert.AreEqual(233.77D.ToString("c"), r.txtGross.Text)
+        ' A fraction under 500 lb is in the L5C band, and 500 lb at M5C is cheaper.
+        enter(1, "499.5")
+        Assert.AreEqual("Rated at M5C", r.txtMsg.Text)
+        ' Inside Delivery (2.50 per cwt, at most 150.00) and the COD fee (2 % of the COD amount, at
+        ' least 15.00), with the COD amount cleared.
+        r.dgAcc.Rows(2).Cells(1).Value = True
+        r.dgAcc.Rows(3).Cells(1).Value = True
+        r.txtCOD.Text = ""
+        enter(1, "7000")
+        Assert.AreEqual({150D.ToString("c") & " (Max)", 15D.ToString("c") & " (Min)"}, {r.dgAcc.Rows(2).Cells(2).Value, r.dgAcc.Rows(3).Cells(2).Value})
     End Sub
 
     ''' <summary>
@@ -107,17 +117,24 @@ Public Class ProgramTests
         Dim src As String = Path.Combine(Path.GetTempPath, "batch.csv")
         File.Delete(Path.Combine(Path.GetTempPath, "batch_Results.csv"))
         File.WriteAllLines(src, {"Ref,Org,Dst,Class1,Weight1,PickUp", "A,27601,28202,100,""1,200"",1/5/2026", _
-                                 "B,27601,99999,100,500,1/5/2026", "C,27601,28202,100,500,1/5/1990"})
+                                 "B,27601,99999,100,500,1/5/2026", "C,27601,28202,100,500,1/5/1990", _
+                                 "D,27601,28202,100,500", "E,27601,28202,100,499.5,1/5/2026"})
+        ' The COD fee (no COD amount in a batch: its minimum, 15.00) after the fuel surcharge.
+        frm.GetAccDataSet.Tables("AccTable").Rows(3)("AccAuto") = True
         Dim b As frmBatch = Forms.frmBatch
         Answer(DialogResult.OK, Sub() b.btnFind.PerformClick(), src)
         Assert.AreEqual("File Accepted", b.lbFile.Items(0))
+        b.chkNoAcc.Checked = False
         Answer(DialogResult.OK, Sub() b.btnRate.PerformClick())
         Dim lines() As String = File.ReadAllLines(b.SaveFileDialog1.FileName)
-        Assert.AreEqual(3, lines.Length)
+        Assert.AreEqual(4, lines.Length)
         StringAssert.EndsWith(",RatedAt,GrossRate,Discount,Discount%,NetRate,Accessorials,TotalCharge", lines(0))
         StringAssert.StartsWith("A,27601,28202,100,""1,200"",1/5/2026,Rated at M1M,""" & 231.84D.ToString("c") & """", lines(1))
+        ' Net 139.104: fuel surcharge 17.388 and the COD fee 15.00.
+        StringAssert.EndsWith(",""" & 32.388D.ToString("c") & """,""" & 171.492D.ToString("c") & """", lines(1))
         Assert.AreEqual("B,27601,99999,100,500,1/5/2026,No Rate", lines(2))
-        Assert.AreEqual("1 records rated", b.lbFile.Items(1))
+        StringAssert.StartsWith("E,27601,28202,100,499.5,1/5/2026,Rated at M5C,", lines(3))
+        Assert.AreEqual("2 records rated", b.lbFile.Items(1))
     End Sub
 
     ''' <summary>
@@ -142,6 +159,14 @@ Public Class ProgramTests
         Assert.AreEqual({"27605", "27608", "27611", "27612"}, {p.dgResults.Rows(0).Cells(1).Value, p.dgResults.Rows(1).Cells(1).Value, _
                                                               p.dgResults.Rows(2).Cells(1).Value, p.dgResults.Rows(3).Cells(1).Value})
         Assert.IsFalse(p.chkCsv.Enabled)
+        ' 28202 (minimum 50.00) and 29201 (13.045 x 4 = 52.18) are two runs, each with its own minimum.
+        p.chkConsolidate.Checked = True
+        p.txtPonyDst.Text = "28202" & vbCrLf & "29201"
+        Answer(DialogResult.Yes, Sub() frm.btnRunPony.PerformClick())
+        Assert.AreEqual({"50", "52.18"}, {p.dgResults.Rows(0).Cells(4).Value, p.dgResults.Rows(1).Cells(4).Value})
+        ' A range that ends at 999 gives 99900 to 99999.
+        p.txtPonyDst.Text = "999:999"
+        Assert.AreEqual("Ready to Run", Answer(DialogResult.No, Sub() frm.btnRunPony.PerformClick()))
     End Sub
 
     <Test>

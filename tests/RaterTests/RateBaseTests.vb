@@ -26,6 +26,7 @@ Public Class RateBaseTests
         Dim Events As New Hashtable
         AddHandler rb.ConversionStarted, Sub(id, rows) Events("Started" & id) = rows
         AddHandler rb.ConversionCompleted, Sub(id, written) Events("Completed" & id) = written
+        AddHandler rb.ConversionError, Sub(id, msg) Events("Error" & id) = msg
         rb.BuildBinaryFiles()
         Return Events
     End Function
@@ -39,6 +40,12 @@ Public Class RateBaseTests
         Assert.AreEqual(7 * 18, New FileInfo(Path.Combine(Folder, "TELSANEX", "Sect3mwb.bin")).Length)
         Assert.AreEqual(36 * 76, New FileInfo(Path.Combine(Folder, "TELSANEX", "Sect5mwb.bin")).Length)
         Assert.AreEqual(18, Directory.GetFiles(Path.Combine(Folder, "TELSANEX"), "*.bin").Length)
+        ' A missing text file is reported, and the files after it are still converted.
+        File.Delete(Path.Combine(Folder, "TELSANEX", "TextData", "Sect3mwb.txt"))
+        Events.Clear()
+        rb.BuildBinaryFiles()
+        Assert.IsNotNull(Events("Error0"))
+        Assert.AreEqual(1, Events("Completed17"))
     End Sub
 
     ''' <summary>
@@ -72,6 +79,12 @@ Public Class RateBaseTests
         Assert.AreEqual(rb.FileRate("75201", "27601").Tables("RateTable").Rows(0)("L5C"), _
                         rb.FileRate("27601", "75201").Tables("RateTable").Rows(0)("L5C"))
         StringAssert.EndsWith(" RMB", rb.FileRate("27601", "75201").Tables("Info").Rows(0)("Tariff"))
+        ' Base codes 101 and 99 are put in numeric order, the order of the Sect4 file.
+        Dim TextData As String = Path.Combine(Folder, "TELSANEX", "TextData")
+        File.WriteAllText(Path.Combine(TextData, "Sect4rmb.txt"), "00099001010000501000" & vbCrLf & File.ReadAllText(Path.Combine(TextData, "Sect4rmb.txt")))
+        File.AppendAllText(Path.Combine(TextData, "Sect3rmb.txt"), "TX77000 77099 0009900000" & vbCrLf)
+        rb.BuildBinaryFiles()
+        Assert.AreEqual("", rb.FileRate("27601", "77001").Tables("Info").Rows(0)("Errors"))
     End Sub
 
     <Test>
@@ -80,6 +93,25 @@ Public Class RateBaseTests
         Assert.AreEqual("Cannot locate origin zip", rb.FileRate("99999", "28202").Tables("Info").Rows(0)("Errors"))
         Assert.AreEqual("Cannot locate destination zip", rb.FileRate("28202", "99999").Tables("Info").Rows(0)("Errors"))
         Assert.AreEqual("Tariff does not rate intra-Canadian shipments", rb.FileRate("K1A0B1", "M5V2T6").Tables("Info").Rows(0)("Errors"))
+    End Sub
+
+    ''' <summary>
+    ''' A range K1A0A0 to K1A9Z9 on base 102, added at the end of Sect3mwb.bin, rates as 27701 does
+    ''' (base 102, no adjustment).
+    ''' </summary>
+    <Test>
+    Public Sub FileRateFindsACanadianPostalCode()
+        Convert()
+        Using BW As New BinaryWriter(File.Open(Path.Combine(Folder, "TELSANEX", "Sect3mwb.bin"), FileMode.Append))
+            BW.Write({"O"c, "N"c})
+            For Each v As UInt32 In {rb.ZipcodeToUInt32("K1A0A0", 6), rb.ZipcodeToUInt32("K1A9Z9", 6), 102UI, 0UI}
+                BW.Write(v)
+            Next
+        End Using
+        Dim L5C As Decimal = rb.FileRate("27601", "27701").Tables("RateTable").Rows(8)("L5C")
+        Dim ds As DataSet = rb.FileRate("27601", "K1A0B1")
+        Assert.AreEqual("", ds.Tables("Info").Rows(0)("Errors"))
+        Assert.AreEqual(L5C, ds.Tables("RateTable").Rows(8)("L5C"))
     End Sub
 
     <Test>
