@@ -51,7 +51,8 @@ Public Class RateBaseTests
     ''' <summary>
     ''' 27601 (base 101, adjustment 3) to 28202 (base 103, adjustment 2): schedule 5, BaseRate 1200,
     ''' multiplier 1.5, so Base = (5 x 1.5 + 1200) / 100 = 12.075. Class 100 factors 2.0 (L5C), 0.9
-    ''' (M20M), 0.7 (M40M). Minimums: 12.075 x 4 = 48.30 raised to 50.00; 12.075 x 8 = 96.60.
+    ''' (M20M), 0.7 (M40M). Minimums (schedule 5, the last in the file): 12.075 x 4 = 48.30 raised to
+    ''' 50.00; 12.075 x 8 = 96.60.
     ''' </summary>
     <Test>
     Public Sub FileRateReadsTheMwbTariff()
@@ -69,6 +70,18 @@ Public Class RateBaseTests
         ds = rb.FileRate("27601", "10001")
         Assert.AreEqual(32D, ds.Tables("RateTable").Rows(8)("L5C"))
         Assert.AreEqual(0, ds.Tables("MinTable").Rows.Count)
+        ' A range K1A0A0 to K1A9Z9 on base 102, added at the end of Sect3mwb.bin, rates as 27701
+        ' does (base 102, no adjustment).
+        Using BW As New BinaryWriter(File.Open(Path.Combine(Folder, "TELSANEX", "Sect3mwb.bin"), FileMode.Append))
+            BW.Write({"O"c, "N"c})
+            For Each v As UInt32 In {rb.ZipcodeToUInt32("K1A0A0", 6), rb.ZipcodeToUInt32("K1A9Z9", 6), 102UI, 0UI}
+                BW.Write(v)
+            Next
+        End Using
+        Dim L5C As Decimal = rb.FileRate("27601", "27701").Tables("RateTable").Rows(8)("L5C")
+        ds = rb.FileRate("27601", "K1A0B1")
+        Assert.AreEqual("", ds.Tables("Info").Rows(0)("Errors"))
+        Assert.AreEqual(L5C, ds.Tables("RateTable").Rows(8)("L5C"))
     End Sub
 
     <Test>
@@ -93,25 +106,6 @@ Public Class RateBaseTests
         Assert.AreEqual("Cannot locate origin zip", rb.FileRate("99999", "28202").Tables("Info").Rows(0)("Errors"))
         Assert.AreEqual("Cannot locate destination zip", rb.FileRate("28202", "99999").Tables("Info").Rows(0)("Errors"))
         Assert.AreEqual("Tariff does not rate intra-Canadian shipments", rb.FileRate("K1A0B1", "M5V2T6").Tables("Info").Rows(0)("Errors"))
-    End Sub
-
-    ''' <summary>
-    ''' A range K1A0A0 to K1A9Z9 on base 102, added at the end of Sect3mwb.bin, rates as 27701 does
-    ''' (base 102, no adjustment).
-    ''' </summary>
-    <Test>
-    Public Sub FileRateFindsACanadianPostalCode()
-        Convert()
-        Using BW As New BinaryWriter(File.Open(Path.Combine(Folder, "TELSANEX", "Sect3mwb.bin"), FileMode.Append))
-            BW.Write({"O"c, "N"c})
-            For Each v As UInt32 In {rb.ZipcodeToUInt32("K1A0A0", 6), rb.ZipcodeToUInt32("K1A9Z9", 6), 102UI, 0UI}
-                BW.Write(v)
-            Next
-        End Using
-        Dim L5C As Decimal = rb.FileRate("27601", "27701").Tables("RateTable").Rows(8)("L5C")
-        Dim ds As DataSet = rb.FileRate("27601", "K1A0B1")
-        Assert.AreEqual("", ds.Tables("Info").Rows(0)("Errors"))
-        Assert.AreEqual(L5C, ds.Tables("RateTable").Rows(8)("L5C"))
     End Sub
 
     <Test>
