@@ -31,8 +31,6 @@ Public Class rater
     Private BR As BinaryReader
     Private ds As New DataSet
 
-    Private MinBlock(10, 1) As Decimal
-
     ''' <summary>
     ''' Adds a trailing backslash if one is missing, then the rate base code folder, so C:\Rates
     ''' becomes C:\Rates\TELSANEX\.
@@ -441,8 +439,6 @@ Public Class rater
             Dim OrgBase As String
             Dim DstBase As String
 
-            Dim Sect3b As Sect3 = New Sect3
-
             ItArbFinal = 1
 
             OrgBase = ""
@@ -518,9 +514,9 @@ Public Class rater
                     ds.Tables("Info").Rows(0).Item(4) = "Cannot read rate class factors"
                     Continue For
                 End If
-                ' Exactly 18 class rows are required, one for each entry of ClassFactors and
-                ' mClasses.
-                If WeightList.Count <> 18 Then
+                ' Exactly mClasses (18) class rows are required, one for each entry of
+                ' ClassFactors.
+                If WeightList.Count <> mClasses Then
                     ds.Tables("Info").Rows(0).Item(4) = "Could not read rate block"
                     Continue For
                 End If
@@ -1144,7 +1140,6 @@ Public Class rater
         Dim OldPos As Integer
         Dim BinFile As String
         Dim ReadCount As Integer
-        Dim TempItArbList As New ArrayList
         Dim ReadSize As Integer
         Dim found As Boolean
         Dim mLen As Integer
