@@ -126,10 +126,10 @@ Public Class frmBatch
 
             Dim FAK As String = frmMain.GetFAK
 
-            ' Class values in the order matching the FAK letters. Classes below is indexed by
+            ' Class values in the order matching the FAK letters. BandList below is indexed by
             ' break - 1.
-            Dim Breaks() As Decimal = {50, 55, 60, 65, 70, 77.5, 85, 92.5, 100, 110, 125, 150, 175, 200, 250, 300, 400, 500}
-            Dim Classes() As String = {"L5C", "M5C", "M1M", "M2M", "M5M", "M10M", "M20M", "M30M", "M40M"}
+            Dim ClsList() As Decimal = {50, 55, 60, 65, 70, 77.5, 85, 92.5, 100, 110, 125, 150, 175, 200, 250, 300, 400, 500}
+            Dim BandList() As String = {"L5C", "M5C", "M1M", "M2M", "M5M", "M10M", "M20M", "M30M", "M40M"}
             Dim ln As String = ""
 
             Me.Refresh()
@@ -232,7 +232,7 @@ Public Class frmBatch
                             Dim classWgt(4, 1) As Decimal
                             Dim numCl As Integer = 0
 
-                            Dim i, ln1, pay As Integer
+                            Dim i, ln1, classPos As Integer
                             For ln1 = 0 To 4
                                 For i = 0 To 1
                                     classWgt(ln1, i) = 0
@@ -250,7 +250,7 @@ Public Class frmBatch
                                     If IsNumeric(cl(colNum(i))) And IsNumeric(cl(colNum(i + 1))) Then
                                         Select Case CDec(cl(colNum(i)))
                                             ' 77/78 and 92/93 are mapped to 77.5 and 92.5 so they
-                                            ' match the Breaks entries.
+                                            ' match the ClsList entries.
                                             Case 77, 78
                                                 classWgt(numCl, 0) = 77.5
                                             Case 92, 93
@@ -326,14 +326,14 @@ Public Class frmBatch
                                         maxweight = 999999
                                 End Select
                                 For ln1 = 0 To numCl
-                                    ' pay is the 1-based position of the class in Breaks, or 0
+                                    ' classPos is the 1-based position of the class in ClsList, or 0
                                     ' when the class is not listed, and then that pair adds
-                                    ' nothing. FAK holds one letter per Breaks position, and the
+                                    ' nothing. FAK holds one letter per ClsList position, and the
                                     ' letter minus "A" is the row in Tables(0), so "C" selects row
                                     ' 2.
-                                    pay = Array.IndexOf(Breaks, classWgt(ln1, 0)) + 1
-                                    If pay > 0 Then
-                                        Dim classLvl As Integer = Asc(Mid(FAK, pay, 1)) - 65
+                                    classPos = Array.IndexOf(ClsList, classWgt(ln1, 0)) + 1
+                                    If classPos > 0 Then
+                                        Dim classLvl As Integer = Asc(Mid(FAK, classPos, 1)) - 65
                                         If classLvl < bestClass Then
                                             bestClass = classLvl
                                         End If
@@ -351,7 +351,7 @@ Public Class frmBatch
                                         End If
                                     End If
                                 Next
-                                ' bestClass stays 999 when no pair's class is in Breaks; the row
+                                ' bestClass stays 999 when no pair's class is in ClsList; the row
                                 ' then gets zero amounts and is not counted as rated.
                                 If bestClass <> 999 Then
                                     If maxweight <= frmMain.GetDefMax Then
@@ -360,14 +360,14 @@ Public Class frmBatch
                                         ' maxweight 2000 adds 800 lb at that rate.
                                         BestTot += (CDec(mds.Tables(0).Rows(bestClass)(break + 1)) * (maxweight - totweight)) / 100
                                     End If
-                                    ' Classes(break - 1) labels the bracket the weight falls in,
-                                    ' and Classes(break) labels the next one up when rating at the
+                                    ' BandList(break - 1) labels the bracket the weight falls in,
+                                    ' and BandList(break) labels the next one up when rating at the
                                     ' higher break is cheaper.
                                     If BestTot < tmpTot Then
                                         tmpTot = BestTot
-                                        rateLine = "Rated at " & Classes(break)
+                                        rateLine = "Rated at " & BandList(break)
                                     Else
-                                        rateLine = "Rated at " & Classes(break - 1)
+                                        rateLine = "Rated at " & BandList(break - 1)
                                     End If
                                     ' With DiscountMC the minimum charge is applied to the gross
                                     ' before discount. Otherwise a floor is applied to the net
@@ -381,7 +381,7 @@ Public Class frmBatch
                                     End If
 
 
-                                    Dim cAuto As Boolean = True
+                                    Dim isDirect As Boolean = True
                                     ' No discount when the next bracket start exceeds NoDiscAt.
                                     If maxweight > frmMain.NoDiscAt Then
                                         tmpPerc = 0
@@ -390,7 +390,7 @@ Public Class frmBatch
                                         ' For ServiceType 1 the direct discount applies only when
                                         ' the destination city is found and ServZip reports zips
                                         ' for it. Otherwise the interline discount is used, and
-                                        ' cAuto = False selects the GetIntMin floor below.
+                                        ' isDirect = False selects the GetIntMin floor below.
                                         If frmMain.BasicInfo.ServiceType = 1 Then
                                             Dim ct As FindCity.ZipInfo = FindCity.GetCity(cl(colNum(2)))
                                             If ct.Found = True Then
@@ -399,11 +399,11 @@ Public Class frmBatch
                                                     tmpPerc = frmMain.GetDirDisc
                                                 Else
                                                     tmpPerc = frmMain.GetIntDisc()
-                                                    cAuto = False
+                                                    isDirect = False
                                                 End If
                                             Else
                                                 tmpPerc = frmMain.GetIntDisc()
-                                                cAuto = False
+                                                isDirect = False
                                             End If
                                         Else
                                             tmpPerc = frmMain.GetDirDisc()
@@ -414,7 +414,7 @@ Public Class frmBatch
                                     End If
                                     tmpFAC = tmpTot + tmpDisc
                                     If frmMain.BasicInfo.DiscountMC Then
-                                        If cAuto = True Then
+                                        If isDirect = True Then
                                             If tmpFAC < frmMain.GetDirMin Then
                                                 tmpFAC = frmMain.GetDirMin
                                                 rateLine = "Floor minimum applies"
