@@ -63,7 +63,7 @@ Public Class frmRate
         End If
 
         'Sets the default COD amount
-        txtCOD.Text = CStr(0)
+        txtCOD.Text = "0"
         'Sets default rate base combo box
         cboRB.DataSource = frmMain.RateBaseCollection
         cboRB.DisplayMember = "myName"
@@ -307,12 +307,12 @@ Public Class frmRate
                 Next
                 DefWt(False)
                 ' These are reset to plain "0", not currency text as on load.
-                txtGross.Text = CStr(0)
-                txtDisc.Text = CStr(0)
+                txtGross.Text = "0"
+                txtDisc.Text = "0"
                 txtDiscPC.Text = ""
-                txtNet.Text = CStr(0)
-                txtAcc.Text = CStr(0)
-                txtTotal.Text = CStr(0)
+                txtNet.Text = "0"
+                txtAcc.Text = "0"
+                txtTotal.Text = "0"
                 txtMsg.Text = ""
                 txtNetMsg.Text = ""
                 Dim r2 As DataGridViewRow
@@ -526,7 +526,7 @@ Public Class frmRate
         Dim Beg As Decimal = 999 'Start with a large number to be higher than the lowest class in the array
         Dim Beg2 As Integer
         Dim u As Integer = 0 'Upper weight of the band, used for the deficit weight
-        Dim Wt As Decimal = CDec(0)
+        Dim Wt As Decimal = 0
         ' FakStr is read fresh each time, so a rate base change takes effect on the next
         ' recalculation.
         FakStr = frmMain.GetFAK
@@ -547,7 +547,7 @@ Public Class frmRate
             ' The 10,000 lb notice is toggled only for this customer code. For others it stays
             ' hidden from load.
             If frmMain.BasicInfo.CustomerCode = "ACGV" Then 'Performance chemicals query
-                If Wt >= CDec(10000) Then txtGT10k.Visible = True Else txtGT10k.Visible = False
+                If Wt >= 10000 Then txtGT10k.Visible = True Else txtGT10k.Visible = False
             End If
             'Find minimum charge
             Dim j As Integer
@@ -598,7 +598,7 @@ Public Class frmRate
                     'Only carry out these rate calculations if weight is less than 50,000lbs
                     If r2.Cells(1).Value < 50000 And r2.Cells(1).Value > 0 Then
                         'Find the class in the dataGrid
-                        i = ClsList.IndexOf(ClsList, CDec(r2.Cells(0).Value)) + 1 ' find the index of the class, used to see where on the tables to look
+                        i = Array.IndexOf(ClsList, CDec(r2.Cells(0).Value)) + 1 ' find the index of the class, used to see where on the tables to look
                         Dim ii As Integer = i - 1
                         'This section tests to see if there is a FAK
                         If isInterlined = False Or frmMain.GetInterlineFAK = True Then
@@ -609,7 +609,7 @@ Public Class frmRate
                             ii = Asc(Microsoft.VisualBasic.Mid$(FakStr, i, 1)) - 65
                         End If
                         'End of FAK test, ii = index to be used for the whole calc
-                        If CDec(ii) < Beg Then Beg = ii 'Lowest class, used for deficit lookup
+                        If ii < Beg Then Beg = ii 'Lowest class, used for deficit lookup
                         'Does the calcs
                         FFcALC = FFcALC + CDec(frmMain.RateBlock.Tables(0).Rows(ii)(FVL)) * CDec(r2.Cells(1).Value) / 100 'Actual Weight
                         '    Creates a FFc (Freight Cost) for each line of the rate grid
@@ -639,7 +639,7 @@ Public Class frmRate
                 Dim r2a As DataGridViewRow
                 For Each r2a In dgFreight.Rows
                     If IsNumeric(r2a.Cells(0).Value) And IsNumeric(r2a.Cells(1).Value) Then 'Skip blank rows
-                        Beg2 = ClsList.IndexOf(ClsList, CDec(r2a.Cells(0).Value)) + 1
+                        Beg2 = Array.IndexOf(ClsList, CDec(r2a.Cells(0).Value)) + 1
                         Dim ii As Integer = Beg2 - 1
                         'Set ii to FAK index if applicable
                         If isInterlined = False Or frmMain.GetInterlineFAK = True Then
