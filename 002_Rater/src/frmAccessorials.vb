@@ -6,7 +6,6 @@ Public Class frmAccessorials
             ' designer ones.
             .AutoGenerateColumns = False
             'Configure columns to display from AccTable
-            .AutoGenerateColumns = False
             ' Columns are bound by index, so the designer column order must not change.
             .Columns(0).DataPropertyName = "AccDesc"
             .Columns(1).DataPropertyName = "AccAuto"
