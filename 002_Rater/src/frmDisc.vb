@@ -27,18 +27,18 @@ Public Class frmDisc
             .SelectedValue = frmMain.GetDefMax
         End With
         'Bind NoDisCAt combo
-        Dim defmax2 As New Collection
-        defmax2.Add(New NameIntValue("L5C", 0))
-        defmax2.Add(New NameIntValue("M5C", 500))
-        defmax2.Add(New NameIntValue("M1M", 1000))
-        defmax2.Add(New NameIntValue("M2M", 2000))
-        defmax2.Add(New NameIntValue("M5M", 5000))
-        defmax2.Add(New NameIntValue("M10M", 10000))
-        defmax2.Add(New NameIntValue("M20M", 20000))
-        defmax2.Add(New NameIntValue("M30M", 30000))
-        defmax2.Add(New NameIntValue("M40M", 40000))
+        Dim discLimit As New Collection
+        discLimit.Add(New NameIntValue("L5C", 0))
+        discLimit.Add(New NameIntValue("M5C", 500))
+        discLimit.Add(New NameIntValue("M1M", 1000))
+        discLimit.Add(New NameIntValue("M2M", 2000))
+        discLimit.Add(New NameIntValue("M5M", 5000))
+        discLimit.Add(New NameIntValue("M10M", 10000))
+        discLimit.Add(New NameIntValue("M20M", 20000))
+        discLimit.Add(New NameIntValue("M30M", 30000))
+        discLimit.Add(New NameIntValue("M40M", 40000))
         With Me.cboDiscLimit
-            .DataSource = defmax2
+            .DataSource = discLimit
             .DisplayMember = "myName"
             .ValueMember = "myValue"
             .SelectedValue = frmMain.NoDiscAt
