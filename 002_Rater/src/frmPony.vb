@@ -290,32 +290,32 @@ Public Class frmPony
                 Case 1 'single digit
                     For i As Integer = 0 To 9999
                         If i < 10 Then
-                            TestZip(zips, strZT & "000" & i)
+                            AddZip(zips, strZT & "000" & i)
                         ElseIf i < 100 Then
-                            TestZip(zips, strZT & "00" & i)
+                            AddZip(zips, strZT & "00" & i)
                         ElseIf i < 1000 Then
-                            TestZip(zips, strZT & "0" & i)
+                            AddZip(zips, strZT & "0" & i)
                         Else
-                            TestZip(zips, strZT & i)
+                            AddZip(zips, strZT & i)
                         End If
                     Next
                 Case 2 'double digit
                     For i As Integer = 0 To 999
                         If i < 10 Then
-                            TestZip(zips, strZT & "00" & i)
+                            AddZip(zips, strZT & "00" & i)
                         ElseIf i < 100 Then
-                            TestZip(zips, strZT & "0" & i)
+                            AddZip(zips, strZT & "0" & i)
                         Else
-                            TestZip(zips, strZT & i)
+                            AddZip(zips, strZT & i)
                         End If
                     Next
                 Case 3 'tripple digit
                     If IsNumeric(strZT) Then
                         For i As Integer = 0 To 99
                             If i < 10 Then
-                                TestZip(zips, strZT & "0" & i)
+                                AddZip(zips, strZT & "0" & i)
                             Else
-                                TestZip(zips, strZT & i)
+                                AddZip(zips, strZT & i)
                             End If
                         Next
                     Else 'canadian postal code A 3 digit
@@ -334,10 +334,10 @@ Public Class frmPony
                     End If
                 Case 4 'canadian postal code FSA
                     For i As Integer = 0 To 9
-                        TestZip(zips, strZT & i)
+                        AddZip(zips, strZT & i)
                     Next
                 Case 5 'us zip code or canadian postal code
-                    TestZip(zips, strZT)
+                    AddZip(zips, strZT)
                 Case 7
                     If IsNumeric(Mid(strZT, 1, 3)) Then
                         Dim pos As Integer = strZT.IndexOf(":")
@@ -350,9 +350,9 @@ Public Class frmPony
                             Do Until start > last Or Len(start) > 3
                                 For i As Integer = 0 To 99
                                     If i < 10 Then
-                                        TestZip(zips, start & "0" & i)
+                                        AddZip(zips, start & "0" & i)
                                     Else
-                                        TestZip(zips, start & i)
+                                        AddZip(zips, start & i)
                                     End If
                                 Next
                                 start = CInt(start) + 1
@@ -395,7 +395,7 @@ Public Class frmPony
         Return zips
     End Function
 
-    Private Sub TestZip(ByRef zips As ArrayList, ByVal zip As String)
+    Private Sub AddZip(ByRef zips As ArrayList, ByVal zip As String)
         zips.Add(zip)
     End Sub
 
